@@ -1,0 +1,4 @@
+Partial Class frmConsoleInspect
+    Inherits System.Windows.Forms.Form
+
+End Class
