@@ -191,7 +191,7 @@ Partial Public Class frmConsoleInspect
         If (work <> "") Then
             Me.DGVComputerData.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterCol1")
+        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerDataCol1")
         If (work <> "") Then
             Me.DGVComputerData.Columns(1).Width = Integer.Parse(work)
         End If

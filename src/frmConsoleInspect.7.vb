@@ -217,7 +217,7 @@ Partial Public Class frmConsoleInspect
             intFile = FreeFile()                        ' ファイル番号割り当て
             ' Append adds to the end of an existing file rather than replacing it, so saving twice
             ' under one name leaves two reports in it.
-            FileOpen(intFile, buf, OpenMode.Append)     ' ファイルオープン
+            FileOpen(intFile, bufname, OpenMode.Append)     ' ファイルオープン
             ' PrintLine writes all of PrintData followed by a line break.
             PrintLine(intFile, PrintData)               ' データを出力
             FileClose(intFile)                          ' ファイルがクローズ
@@ -381,7 +381,7 @@ Partial Public Class frmConsoleInspect
                     & ParentPrinterTable(DispSelectPrinterNoF).CommonPrinterName _
                     & Chr(13) & Chr(10)
                 wk = wk & "　　集計期間："
-                If DispIndexFPE <> 13 Then
+                If DispIndexFPF <> 13 Then
                     wk = wk & DispFromYFPF.ToString & "年"
                     wk = wk & DispFromMFPF.ToString & "月　～　"
                     wk = wk & DispToYFPF.ToString & "年"
@@ -417,7 +417,7 @@ Partial Public Class frmConsoleInspect
             Case 10
                 wk = "プリンタ別集計" & Chr(13) & Chr(10) & Chr(13) & Chr(10) _
                     & "　　プリンタ名："
-                wk = wk & PrinterTable(PrintPrinterNo).CommonPrinterName _
+                wk = wk & ParentPrinterTable(PrintPrinterNo).CommonPrinterName _
                                         & Chr(13) & Chr(10)
                 wk = wk & "　　集計期間："
                 wk = wk & CalcYFPG.ToString & "年"
@@ -599,7 +599,7 @@ Partial Public Class frmConsoleInspect
                     & """" _
                     & Chr(13) & Chr(10)
                 wk = wk & "集計期間,"
-                If DispIndexFPE <> 13 Then
+                If DispIndexFPF <> 13 Then
                     wk = wk & DispFromYFPF.ToString & "年,"
                     wk = wk & DispFromMFPF.ToString & "月,"
                     wk = wk & DispToYFPF.ToString & "年,"
@@ -625,7 +625,7 @@ Partial Public Class frmConsoleInspect
                 PrintData = wk & PrintData
             Case 10
                 wk = "プリンタ別集計" & Chr(13) & Chr(10) & "プリンタ名," & """" _
-                             & PrinterTable(PrintPrinterNo).CommonPrinterName _
+                             & ParentPrinterTable(PrintPrinterNo).CommonPrinterName _
                                         & """" & Chr(13) & Chr(10)
                 wk = wk & "集計期間,"
                 wk = wk & CalcYFPG.ToString & "年,"
