@@ -629,6 +629,7 @@ Partial Class frmConsoleInspect
         Me.DGVSection.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn10, Me.DataGridViewTextBoxColumn11, Me.DataGridViewTextBoxColumn12})
         Me.DGVSection.Location = New System.Drawing.Point(3, 3)
         Me.DGVSection.Name = "DGVSection"
+        Me.DGVSection.AllowUserToAddRows = False
         Me.DGVSection.ReadOnly = True
         Me.DGVSection.RowTemplate.Height = 21
         Me.DGVSection.Size = New System.Drawing.Size(471, 216)
@@ -684,6 +685,7 @@ Partial Class frmConsoleInspect
         Me.DGVPrinterSum.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn13, Me.DataGridViewTextBoxColumn14, Me.DataGridViewTextBoxColumn15})
         Me.DGVPrinterSum.Location = New System.Drawing.Point(3, 3)
         Me.DGVPrinterSum.Name = "DGVPrinterSum"
+        Me.DGVPrinterSum.AllowUserToAddRows = False
         Me.DGVPrinterSum.ReadOnly = True
         Me.DGVPrinterSum.RowTemplate.Height = 21
         Me.DGVPrinterSum.Size = New System.Drawing.Size(471, 216)
@@ -739,6 +741,7 @@ Partial Class frmConsoleInspect
         Me.DGVUser.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn1, Me.DataGridViewTextBoxColumn2, Me.DataGridViewTextBoxColumn3})
         Me.DGVUser.Location = New System.Drawing.Point(3, 3)
         Me.DGVUser.Name = "DGVUser"
+        Me.DGVUser.AllowUserToAddRows = False
         Me.DGVUser.ReadOnly = True
         Me.DGVUser.RowTemplate.Height = 21
         Me.DGVUser.Size = New System.Drawing.Size(471, 216)
@@ -794,6 +797,7 @@ Partial Class frmConsoleInspect
         Me.DGVComputer.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn4, Me.DataGridViewTextBoxColumn5, Me.DataGridViewTextBoxColumn6})
         Me.DGVComputer.Location = New System.Drawing.Point(3, 3)
         Me.DGVComputer.Name = "DGVComputer"
+        Me.DGVComputer.AllowUserToAddRows = False
         Me.DGVComputer.ReadOnly = True
         Me.DGVComputer.RowTemplate.Height = 21
         Me.DGVComputer.Size = New System.Drawing.Size(471, 216)
