@@ -13,19 +13,17 @@ Friend Module TestSupport
 
     Friend Function MakeDb(Optional ByVal extraSql As String = "") As String
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "epmtest_" & Guid.NewGuid().ToString("N") & ".mdb")
-        Dim psi As New Diagnostics.ProcessStartInfo("sqlite3", path) With {.UseShellExecute = False, .RedirectStandardInput = True}
-        Using p As Diagnostics.Process = Diagnostics.Process.Start(psi)
-            p.StandardInput.WriteLine(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "epmDatabase.sql")))
-            p.StandardInput.WriteLine(extraSql)
-            p.StandardInput.Close()
-            p.WaitForExit()
-        End Using
+        RunSql(path, IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "epmDatabase.sql")) & extraSql)
         Return path
     End Function
 
     Friend Sub RunSql(ByVal path As String, ByVal sql As String)
-        Dim psi As New Diagnostics.ProcessStartInfo("sqlite3", path & " """ & sql & """") With {.UseShellExecute = False}
-        Diagnostics.Process.Start(psi).WaitForExit()
+        Dim psi As New Diagnostics.ProcessStartInfo("sqlite3", path) With {.UseShellExecute = False, .RedirectStandardInput = True}
+        Using p As Diagnostics.Process = Diagnostics.Process.Start(psi)
+            p.StandardInput.WriteLine(sql)
+            p.StandardInput.Close()
+            p.WaitForExit()
+        End Using
     End Sub
 
     Friend ReadOnly Property WorkCopy As String
