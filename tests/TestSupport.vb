@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -112,7 +111,7 @@ Friend Module TestSupport
                 Seen.Add(Describe(f))
                 If Answers.Count = 0 Then
                     ' A dialog nobody expected: closed, and left in Seen for the test to see.
-                    f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
+                    CloseForm()(f)
                 Else
                     Answers.Dequeue()(f)
                 End If
