@@ -131,6 +131,8 @@ Partial Public Class frmConsoleInspect
                         Call ComputerNameGet()
                     End If
                     If ComputerNameCount < 1 Then Exit Sub
+                    ReDim PrintPaperSumTable(Math.Max(UserCount, ComputerNameCount), PrinterCount)
+                    ReDim ParentPrintPaperSumTable(Math.Max(UserCount, ComputerNameCount), ParentPrinterCount)
 
                     'データストア検索条件（期間指定）文字列
                     term_from = ""

@@ -23,11 +23,15 @@ Public Class ReadTests
     End Sub
 
     <Fact>
-    Public Sub ComputerByPrinterGroup()
-        Dim f As frmConsoleInspect = StartNewUser()
+    Public Sub ComputerByPrinterGroupWithMoreComputersThanUsers()
+        Dim f As frmConsoleInspect = StartNewUser(
+            "INSERT INTO tblPrintingData VALUES (1, 3, 'PC04', 'a.pdf', 1, 5, datetime('now', 'start of month', '+13 hours'));" &
+            "INSERT INTO tblPrintingData VALUES (3, 2, 'PC05', 'b.pdf', 1, 1, datetime('now', 'start of month', '+14 hours'));")
         Try
             Read(f, 1)
-            Assert.Equal({"PC01|Aグループ|7", "PC02|Bプリンタ|2", "PC03|Aグループ|12"}, Rows(f.DGVComputerPrinter, DataArea.CPcntFP))
+            Assert.Equal({"PC01|Aグループ|7", "PC02|Bプリンタ|2", "PC03|Aグループ|12", "PC04|Bプリンタ|5", "PC05|Aグループ|1"}, Rows(f.DGVComputerPrinter, DataArea.CPcntFP))
+            Read(f, 0)
+            Assert.Equal({"yamada(山田太郎)|Aグループ|7", "yamada(山田太郎)|Bプリンタ|5", "suzuki(鈴木花子)|Bプリンタ|2", "tanaka(田中一郎)|Aグループ|13"}, Rows(f.DGVUserPrinter, DataArea.UPcntFP))
         Finally
             f.Close()
         End Try
