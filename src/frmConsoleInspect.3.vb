@@ -103,6 +103,7 @@ Partial Public Class frmConsoleInspect
         ' or Integer.Parse throws out of Load.
         work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "Top")
         If (work <> "") Then
+            Me.StartPosition = FormStartPosition.Manual
             Me.Top = Integer.Parse(work)
         End If
         work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "Left")

@@ -62,6 +62,8 @@ Public Class StartTests
         Dim f As frmConsoleInspect = StartNewUser()
         f.Width = 900
         f.Height = 640
+        f.Left = 20
+        f.Top = 30
         f.DGVComputerData.Columns(1).Width = 123
         f.DGVUserPrinter.Columns(0).Width = 150
         f.CB1.SelectedIndex = 2
@@ -72,7 +74,7 @@ Public Class StartTests
 
         Dim g As frmConsoleInspect = StartConsole(New List(Of String), Click("キャンセル"), Click("No"))
         Try
-            Assert.Equal({900, 640}, {g.Width, g.Height})
+            Assert.Equal({900, 640, 20, 30}, {g.Width, g.Height, g.Left, g.Top})
             Assert.Equal({123, 150}, {g.DGVComputerData.Columns(1).Width, g.DGVUserPrinter.Columns(0).Width})
             Assert.Equal(2, g.CB1.SelectedIndex)
             Assert.Equal((Now.Year - 1).ToString, g.lbToY.Text)
