@@ -181,7 +181,7 @@ Partial Class frmConsoleInspect
         Call RegAccess.SetReg(SubKey, Name, Value)
 
         SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVSectionCol1"
+        Name = "DGVSectionCol2"
         Value = DGVSection.Columns(2).Width.ToString
         Call RegAccess.SetReg(SubKey, Name, Value)
 
@@ -196,7 +196,7 @@ Partial Class frmConsoleInspect
         Call RegAccess.SetReg(SubKey, Name, Value)
 
         SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterSumCol1"
+        Name = "DGVPrinterSumCol2"
         Value = DGVPrinterSum.Columns(2).Width.ToString
         Call RegAccess.SetReg(SubKey, Name, Value)
 
@@ -211,7 +211,7 @@ Partial Class frmConsoleInspect
         Call RegAccess.SetReg(SubKey, Name, Value)
 
         SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVUserCol1"
+        Name = "DGVUserCol2"
         Value = DGVUser.Columns(2).Width.ToString
         Call RegAccess.SetReg(SubKey, Name, Value)
 
@@ -226,7 +226,7 @@ Partial Class frmConsoleInspect
         Call RegAccess.SetReg(SubKey, Name, Value)
 
         SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVComputerCol1"
+        Name = "DGVComputerCol2"
         Value = DGVComputer.Columns(2).Width.ToString
         Call RegAccess.SetReg(SubKey, Name, Value)
 

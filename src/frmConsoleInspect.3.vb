@@ -247,7 +247,7 @@ Partial Public Class frmConsoleInspect
         If (work <> "") Then
             Me.DGVSection.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVSectionCol1")
+        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVSectionCol2")
         If (work <> "") Then
             Me.DGVSection.Columns(2).Width = Integer.Parse(work)
         End If
@@ -260,7 +260,7 @@ Partial Public Class frmConsoleInspect
         If (work <> "") Then
             Me.DGVPrinterSum.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterSumCol1")
+        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterSumCol2")
         If (work <> "") Then
             Me.DGVPrinterSum.Columns(2).Width = Integer.Parse(work)
         End If
@@ -273,7 +273,7 @@ Partial Public Class frmConsoleInspect
         If (work <> "") Then
             Me.DGVUser.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserCol1")
+        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserCol2")
         If (work <> "") Then
             Me.DGVUser.Columns(2).Width = Integer.Parse(work)
         End If
@@ -286,7 +286,7 @@ Partial Public Class frmConsoleInspect
         If (work <> "") Then
             Me.DGVComputer.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerCol1")
+        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerCol2")
         If (work <> "") Then
             Me.DGVComputer.Columns(2).Width = Integer.Parse(work)
         End If
