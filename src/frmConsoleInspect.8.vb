@@ -486,8 +486,8 @@ Partial Public Class frmConsoleInspect
     ' 時間差のチェック
     Private Sub TimeDiffCheck()
         ' Prompts for a reload once DBIntvl minutes have passed since CopyTime. CopyTime is reset
-        ' to Now on every call, whether or not a prompt was shown, the user agreed, or the copy
-        ' succeeded. Each check therefore starts a new interval.
+        ' to Now once the prompt has been shown, whether or not the user agreed or the copy
+        ' succeeded, so the next prompt comes DBIntvl minutes later.
         Dim CheckTime As Date
         Dim UserAnswer As MsgBoxResult
 
@@ -510,10 +510,10 @@ Partial Public Class frmConsoleInspect
                             "オフラインの可能性があります。", MsgBoxStyle.OkOnly, "epmConsolePortable")
                 End If
             End If
-        End If
 
-        ' コピーした時間を更新
-        CopyTime = Now
+            ' コピーした時間を更新
+            CopyTime = Now
+        End If
     End Sub
 
 
