@@ -438,6 +438,8 @@ Partial Public Class frmConsoleInspect
 
         e.Graphics.DrawString(Mid(PrintData, PrintCurrChar + 1), WorkFont, _
               Brushes.Black, area, format)
+        WorkFont.Dispose()
+        format.Dispose()
 
         ' Mid is one-based, so the next page takes text from PrintCurrChar + 1. For example, if
         ' 3,000 characters fit on page one, page two starts at character 3,001.
