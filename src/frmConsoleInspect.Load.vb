@@ -1,5 +1,4 @@
 Imports System.IO
-Imports ADODB
 
 Partial Public Class frmConsoleInspect
     Inherits System.Windows.Forms.Form

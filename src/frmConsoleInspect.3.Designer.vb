@@ -1,4 +1,0 @@
-Partial Class frmConsoleInspect
-    Inherits System.Windows.Forms.Form
-
-End Class
