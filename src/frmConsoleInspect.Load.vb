@@ -25,7 +25,7 @@ Partial Public Class frmConsoleInspect
         '前回使用時の設定値を取得
 
         '前回DBファイルパスを取得
-        DBPathORG = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DatabasePath")
+        DBPathORG = GetReg(RegKey, RegDBPath)
         ' An empty registry value means no path has been saved yet. The path then comes from the
         ' app config, and if that read throws (for example when the key is missing) from the fixed
         ' UNC default.
@@ -40,7 +40,7 @@ Partial Public Class frmConsoleInspect
             frmDBPath.ShowDialog()
             frmDBPath.Close()
             If (DBPathORG <> "") Then
-                SetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DatabasePath", DBPathORG)
+                SetReg(RegKey, RegDBPath, DBPathORG)
             End If
         End If
 
@@ -100,192 +100,192 @@ Partial Public Class frmConsoleInspect
         Dim work As String
         ' Only an empty string keeps the designer value. Any other text must parse as an integer,
         ' or Integer.Parse throws out of Load.
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "Top")
+        work = GetReg(RegKey, RegFormTop)
         If (work <> "") Then
             Me.StartPosition = FormStartPosition.Manual
             Me.Top = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "Left")
+        work = GetReg(RegKey, RegFormLeft)
         If (work <> "") Then
             Me.Left = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "Width")
+        work = GetReg(RegKey, RegFormWidth)
         If (work <> "") Then
             Me.Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "Height")
+        work = GetReg(RegKey, RegFormHeight)
         If (work <> "") Then
             Me.Height = Integer.Parse(work)
         End If
 
         'グリッド幅設定値を取得
         ''ユーザー-プリンタ
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserPrinterCol0")
+        work = GetReg(RegKey, RegDGVUserPrinterCol0)
         If (work <> "") Then
             ' Widths are applied before the FrameMake calls further down, so every grid named here
             ' must already have the indexed column at this point or Columns(n) throws.
             Me.DGVUserPrinter.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserPrinterCol1")
+        work = GetReg(RegKey, RegDGVUserPrinterCol1)
         If (work <> "") Then
             Me.DGVUserPrinter.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserPrinterCol2")
+        work = GetReg(RegKey, RegDGVUserPrinterCol2)
         If (work <> "") Then
             Me.DGVUserPrinter.Columns(2).Width = Integer.Parse(work)
         End If
         ''コンピュータープリンタ
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerPrinterCol0")
+        work = GetReg(RegKey, RegDGVComputerPrinterCol0)
         If (work <> "") Then
             Me.DGVComputerPrinter.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerPrinterCol1")
+        work = GetReg(RegKey, RegDGVComputerPrinterCol1)
         If (work <> "") Then
             Me.DGVComputerPrinter.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerPrinterCol2")
+        work = GetReg(RegKey, RegDGVComputerPrinterCol2)
         If (work <> "") Then
             Me.DGVComputerPrinter.Columns(2).Width = Integer.Parse(work)
         End If
         ''印刷明細
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrintCol0")
+        work = GetReg(RegKey, RegDGVPrintCol0)
         If (work <> "") Then
             Me.DGVPrint.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrintCol1")
+        work = GetReg(RegKey, RegDGVPrintCol1)
         If (work <> "") Then
             Me.DGVPrint.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrintCol2")
+        work = GetReg(RegKey, RegDGVPrintCol2)
         If (work <> "") Then
             Me.DGVPrint.Columns(2).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrintCol3")
+        work = GetReg(RegKey, RegDGVPrintCol3)
         If (work <> "") Then
             Me.DGVPrint.Columns(3).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrintCol4")
+        work = GetReg(RegKey, RegDGVPrintCol4)
         If (work <> "") Then
             Me.DGVPrint.Columns(4).Width = Integer.Parse(work)
         End If
         ''ユーザーごとの印刷枚数
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserDataCol0")
+        work = GetReg(RegKey, RegDGVUserDataCol0)
         If (work <> "") Then
             Me.DGVUserData.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserDataCol1")
+        work = GetReg(RegKey, RegDGVUserDataCol1)
         If (work <> "") Then
             Me.DGVUserData.Columns(1).Width = Integer.Parse(work)
         End If
         ''プリンタごとの印刷枚数
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterCol0")
+        work = GetReg(RegKey, RegDGVPrinterCol0)
         If (work <> "") Then
             Me.DGVPrinter.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterCol1")
+        work = GetReg(RegKey, RegDGVPrinterCol1)
         If (work <> "") Then
             Me.DGVPrinter.Columns(1).Width = Integer.Parse(work)
         End If
         ''コンピュータ毎印刷枚数
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerDataCol0")
+        work = GetReg(RegKey, RegDGVComputerDataCol0)
         If (work <> "") Then
             Me.DGVComputerData.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerDataCol1")
+        work = GetReg(RegKey, RegDGVComputerDataCol1)
         If (work <> "") Then
             Me.DGVComputerData.Columns(1).Width = Integer.Parse(work)
         End If
         ''消費担当者数
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVBusyoDataCol0")
+        work = GetReg(RegKey, RegDGVBusyoDataCol0)
         If (work <> "") Then
             Me.DGVBusyoData.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVBusyoDataCol1")
+        work = GetReg(RegKey, RegDGVBusyoDataCol1)
         If (work <> "") Then
             Me.DGVBusyoData.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVBusyoDataCol2")
+        work = GetReg(RegKey, RegDGVBusyoDataCol2)
         If (work <> "") Then
             Me.DGVBusyoData.Columns(2).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVBusyoDataCol3")
+        work = GetReg(RegKey, RegDGVBusyoDataCol3)
         If (work <> "") Then
             Me.DGVBusyoData.Columns(3).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVBusyoDataCol4")
+        work = GetReg(RegKey, RegDGVBusyoDataCol4)
         If (work <> "") Then
             Me.DGVBusyoData.Columns(4).Width = Integer.Parse(work)
         End If
         ''プリンタ部数
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterBusyoDataCol0")
+        work = GetReg(RegKey, RegDGVPrinterBusyoDataCol0)
         If (work <> "") Then
             Me.DGVPrinterBusyoData.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterBusyoDataCol1")
+        work = GetReg(RegKey, RegDGVPrinterBusyoDataCol1)
         If (work <> "") Then
             Me.DGVPrinterBusyoData.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterBusyoDataCol2")
+        work = GetReg(RegKey, RegDGVPrinterBusyoDataCol2)
         If (work <> "") Then
             Me.DGVPrinterBusyoData.Columns(2).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterBusyoDataCol3")
+        work = GetReg(RegKey, RegDGVPrinterBusyoDataCol3)
         If (work <> "") Then
             Me.DGVPrinterBusyoData.Columns(3).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterBusyoDataCol4")
+        work = GetReg(RegKey, RegDGVPrinterBusyoDataCol4)
         If (work <> "") Then
             Me.DGVPrinterBusyoData.Columns(4).Width = Integer.Parse(work)
         End If
         ''部門
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVSectionCol0")
+        work = GetReg(RegKey, RegDGVSectionCol0)
         If (work <> "") Then
             Me.DGVSection.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVSectionCol1")
+        work = GetReg(RegKey, RegDGVSectionCol1)
         If (work <> "") Then
             Me.DGVSection.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVSectionCol2")
+        work = GetReg(RegKey, RegDGVSectionCol2)
         If (work <> "") Then
             Me.DGVSection.Columns(2).Width = Integer.Parse(work)
         End If
         ''プリンタ紙枚数
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterSumCol0")
+        work = GetReg(RegKey, RegDGVPrinterSumCol0)
         If (work <> "") Then
             Me.DGVPrinterSum.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterSumCol1")
+        work = GetReg(RegKey, RegDGVPrinterSumCol1)
         If (work <> "") Then
             Me.DGVPrinterSum.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVPrinterSumCol2")
+        work = GetReg(RegKey, RegDGVPrinterSumCol2)
         If (work <> "") Then
             Me.DGVPrinterSum.Columns(2).Width = Integer.Parse(work)
         End If
         ''ユーザー
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserCol0")
+        work = GetReg(RegKey, RegDGVUserCol0)
         If (work <> "") Then
             Me.DGVUser.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserCol1")
+        work = GetReg(RegKey, RegDGVUserCol1)
         If (work <> "") Then
             Me.DGVUser.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVUserCol2")
+        work = GetReg(RegKey, RegDGVUserCol2)
         If (work <> "") Then
             Me.DGVUser.Columns(2).Width = Integer.Parse(work)
         End If
         ''コンピュータ
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerCol0")
+        work = GetReg(RegKey, RegDGVComputerCol0)
         If (work <> "") Then
             Me.DGVComputer.Columns(0).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerCol1")
+        work = GetReg(RegKey, RegDGVComputerCol1)
         If (work <> "") Then
             Me.DGVComputer.Columns(1).Width = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DGVComputerCol2")
+        work = GetReg(RegKey, RegDGVComputerCol2)
         If (work <> "") Then
             Me.DGVComputer.Columns(2).Width = Integer.Parse(work)
         End If
@@ -305,34 +305,34 @@ Partial Public Class frmConsoleInspect
         CalcY = Now.Year
         CalcM = Now.Month
 
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DispIndex")
+        work = GetReg(RegKey, RegDispIndex)
         If (work <> "") Then
             DispIndex = Integer.Parse(work)
         End If
 
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DispToY")
+        work = GetReg(RegKey, RegDispToY)
         If (work <> "") Then
             DispToY = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DispToM")
+        work = GetReg(RegKey, RegDispToM)
         If (work <> "") Then
             DispToM = Integer.Parse(work)
         End If
 
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DispFromY")
+        work = GetReg(RegKey, RegDispFromY)
         If (work <> "") Then
             DispFromY = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DispFromM")
+        work = GetReg(RegKey, RegDispFromM)
         If (work <> "") Then
             DispFromM = Integer.Parse(work)
         End If
 
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "CalcY")
+        work = GetReg(RegKey, RegCalcY)
         If (work <> "") Then
             CalcY = Integer.Parse(work)
         End If
-        work = GetReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "CalcM")
+        work = GetReg(RegKey, RegCalcM)
         If (work <> "") Then
             CalcM = Integer.Parse(work)
         End If

@@ -10,264 +10,78 @@ Partial Class frmConsoleInspect
     Private Sub frmConsolePremium_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' This key also holds DatabasePath, which DBCopy deletes when the source database is
         ' missing or the copy fails.
-        Dim SubKey As String = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Dim Name As String = "Top"
         ' These are the bounds at the moment of closing, so a minimized or maximized window saves
         ' those bounds rather than its normal ones.
-        Dim Value As String = Top.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegFormTop, Top.ToString)
+        Call RegAccess.SetReg(RegKey, RegFormLeft, Left.ToString)
+        Call RegAccess.SetReg(RegKey, RegFormWidth, Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegFormHeight, Height.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "Left"
-        Value = Left.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "Width"
-        Value = Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "Height"
-        Value = Height.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVUserPrinterCol0"
         ' Columns(n) throws if the grid has fewer columns than the index used here. An exception
         ' stops this handler, so none of the values after it are written.
-        Value = DGVUserPrinter.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVUserPrinterCol0, DGVUserPrinter.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVUserPrinterCol1, DGVUserPrinter.Columns(1).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVUserPrinterCol2, DGVUserPrinter.Columns(2).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVUserPrinterCol1"
-        Value = DGVUserPrinter.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVComputerPrinterCol0, DGVComputerPrinter.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVComputerPrinterCol1, DGVComputerPrinter.Columns(1).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVComputerPrinterCol2, DGVComputerPrinter.Columns(2).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVUserPrinterCol2"
-        Value = DGVUserPrinter.Columns(2).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVPrintCol0, DGVPrint.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrintCol1, DGVPrint.Columns(1).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrintCol2, DGVPrint.Columns(2).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrintCol3, DGVPrint.Columns(3).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrintCol4, DGVPrint.Columns(4).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVComputerPrinterCol0"
-        Value = DGVComputerPrinter.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVUserDataCol0, DGVUserData.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVUserDataCol1, DGVUserData.Columns(1).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVComputerPrinterCol1"
-        Value = DGVComputerPrinter.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterCol0, DGVPrinter.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterCol1, DGVPrinter.Columns(1).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVComputerPrinterCol2"
-        Value = DGVComputerPrinter.Columns(2).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVComputerDataCol0, DGVComputerData.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVComputerDataCol1, DGVComputerData.Columns(1).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrintCol0"
-        Value = DGVPrint.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVBusyoDataCol0, DGVBusyoData.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVBusyoDataCol1, DGVBusyoData.Columns(1).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVBusyoDataCol2, DGVBusyoData.Columns(2).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVBusyoDataCol3, DGVBusyoData.Columns(3).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVBusyoDataCol4, DGVBusyoData.Columns(4).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrintCol1"
-        Value = DGVPrint.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterBusyoDataCol0, DGVPrinterBusyoData.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterBusyoDataCol1, DGVPrinterBusyoData.Columns(1).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterBusyoDataCol2, DGVPrinterBusyoData.Columns(2).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterBusyoDataCol3, DGVPrinterBusyoData.Columns(3).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterBusyoDataCol4, DGVPrinterBusyoData.Columns(4).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrintCol2"
-        Value = DGVPrint.Columns(2).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVSectionCol0, DGVSection.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVSectionCol1, DGVSection.Columns(1).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVSectionCol2, DGVSection.Columns(2).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrintCol3"
-        Value = DGVPrint.Columns(3).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterSumCol0, DGVPrinterSum.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterSumCol1, DGVPrinterSum.Columns(1).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVPrinterSumCol2, DGVPrinterSum.Columns(2).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrintCol4"
-        Value = DGVPrint.Columns(4).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVUserCol0, DGVUser.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVUserCol1, DGVUser.Columns(1).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVUserCol2, DGVUser.Columns(2).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVUserDataCol0"
-        Value = DGVUserData.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDGVComputerCol0, DGVComputer.Columns(0).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVComputerCol1, DGVComputer.Columns(1).Width.ToString)
+        Call RegAccess.SetReg(RegKey, RegDGVComputerCol2, DGVComputer.Columns(2).Width.ToString)
 
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVUserDataCol1"
-        Value = DGVUserData.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterCol0"
-        Value = DGVPrinter.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterCol1"
-        Value = DGVPrinter.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVComputerDataCol0"
-        Value = DGVComputerData.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVComputerDataCol1"
-        Value = DGVComputerData.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVBusyoDataCol0"
-        Value = DGVBusyoData.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVBusyoDataCol1"
-        Value = DGVBusyoData.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVBusyoDataCol2"
-        Value = DGVBusyoData.Columns(2).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVBusyoDataCol3"
-        Value = DGVBusyoData.Columns(3).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVBusyoDataCol4"
-        Value = DGVBusyoData.Columns(4).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterBusyoDataCol0"
-        Value = DGVPrinterBusyoData.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterBusyoDataCol1"
-        Value = DGVPrinterBusyoData.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterBusyoDataCol2"
-        Value = DGVPrinterBusyoData.Columns(2).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterBusyoDataCol3"
-        Value = DGVPrinterBusyoData.Columns(3).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterBusyoDataCol4"
-        Value = DGVPrinterBusyoData.Columns(4).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVSectionCol0"
-        Value = DGVSection.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVSectionCol1"
-        Value = DGVSection.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVSectionCol2"
-        Value = DGVSection.Columns(2).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterSumCol0"
-        Value = DGVPrinterSum.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterSumCol1"
-        Value = DGVPrinterSum.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVPrinterSumCol2"
-        Value = DGVPrinterSum.Columns(2).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVUserCol0"
-        Value = DGVUser.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVUserCol1"
-        Value = DGVUser.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVUserCol2"
-        Value = DGVUser.Columns(2).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVComputerCol0"
-        Value = DGVComputer.Columns(0).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVComputerCol1"
-        Value = DGVComputer.Columns(1).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DGVComputerCol2"
-        Value = DGVComputer.Columns(2).Width.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DispIndex"
         ' DispIndex and the Disp* year and month values are saved as they stand, with no range
         ' check.
-        Value = DispIndex.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DispToY"
-        Value = DispToY.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DispToM"
-        Value = DispToM.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DispFromY"
-        Value = DispFromY.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "DispFromM"
-        Value = DispFromM.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegDispIndex, DispIndex.ToString)
+        Call RegAccess.SetReg(RegKey, RegDispToY, DispToY.ToString)
+        Call RegAccess.SetReg(RegKey, RegDispToM, DispToM.ToString)
+        Call RegAccess.SetReg(RegKey, RegDispFromY, DispFromY.ToString)
+        Call RegAccess.SetReg(RegKey, RegDispFromM, DispFromM.ToString)
 
         ' CalcY and CalcM are stored separately from the display period, so the two periods
         ' persist independently.
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "CalcY"
-        Value = CalcY.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
-
-        SubKey = "SOFTWARE\EcoPrintManagement\InspectProgramSetting"
-        Name = "CalcM"
-        Value = CalcM.ToString
-        Call RegAccess.SetReg(SubKey, Name, Value)
+        Call RegAccess.SetReg(RegKey, RegCalcY, CalcY.ToString)
+        Call RegAccess.SetReg(RegKey, RegCalcM, CalcM.ToString)
 
     End Sub
 
@@ -298,7 +112,7 @@ TryNext:
                 ' an older working copy.
                 DBCopy = False
                 DBPathORG = ""
-                Call RegAccess.DeleteReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DatabasePath")   'コピー元の従業員台帳ファイルがない場合は検察用設定情報レジストリ削除
+                Call RegAccess.DeleteReg(RegKey, RegDBPath)   'コピー元の従業員台帳ファイルがない場合は検察用設定情報レジストリ削除
             End If
         Catch ex As Exception   '実行時例外
             ' A failed copy is treated like a missing source: the result is False, the in-memory
@@ -306,7 +120,7 @@ TryNext:
             ' time.
             DBCopy = False
             DBPathORG = ""
-            Call RegAccess.DeleteReg("SOFTWARE\EcoPrintManagement\InspectProgramSetting", "DatabasePath")
+            Call RegAccess.DeleteReg(RegKey, RegDBPath)
             ' CopyTime is updated even though no copy was made.
             CopyTime = Now
             ' Jumps back and repeats the existence check with DBPathORG already cleared. The
