@@ -51,15 +51,9 @@ Partial Public Class frmConsoleInspect
         ' the old file's contents are used as they stand.
         If (File.Exists(DBPath)) Then
             Dim FileStamp As DateTime = File.GetLastWriteTime(DBPath)
-            Dim FileStampY As Integer = FileStamp.Year
-            Dim FileStampM As Integer = FileStamp.Month
-            Dim FileStampD As Integer = FileStamp.Day
-            Dim FileStampH As Integer = FileStamp.Hour
-            Dim FileStampMin As Integer = FileStamp.Minute
-            Dim FileStampS As Integer = FileStamp.Second
             ' The file's last write time is shown without zero padding, so 9:05:03 reads as
             ' 9時:5分3秒.
-            Dim msg As Object = "前回、" + FileStampY.ToString + "年" + FileStampM.ToString + "月" + FileStampD.ToString + "日" + FileStampH.ToString + "時:" + FileStampMin.ToString + "分" + FileStampS.ToString + "秒までの情報を記録したデータベースが存在します。" + vbCrLf + "最新情報の再取り出しを行いますか？" + vbCrLf + "(取出しには時間がかかる可能性があります。)"
+            Dim msg As String = "前回、" + FileStamp.Year.ToString + "年" + FileStamp.Month.ToString + "月" + FileStamp.Day.ToString + "日" + FileStamp.Hour.ToString + "時:" + FileStamp.Minute.ToString + "分" + FileStamp.Second.ToString + "秒までの情報を記録したデータベースが存在します。" + vbCrLf + "最新情報の再取り出しを行いますか？" + vbCrLf + "(取出しには時間がかかる可能性があります。)"
             If (MsgBox(msg, MsgBoxStyle.YesNo, "epmConsolePortable") = MsgBoxResult.Yes) Then
                 If (DBCopy() = False) Then
                     MsgBox("データベースが見つかりません。一旦処理を終了しますので再度データベースを指定してください。", , "epmConsolePortable")

@@ -2,7 +2,6 @@ Partial Public Class frmConsoleInspect
     Inherits System.Windows.Forms.Form
 
   Private Sub PrinterInfoGet()
-    Dim SubTitle As String
     Dim Ini As Integer
     Dim Cnt As Integer
     Dim RecCount As Integer
@@ -13,19 +12,16 @@ Partial Public Class frmConsoleInspect
     DataArea.PrinterCount = 0
     DataArea.ParentPrinterCount = 0
 
-    SubTitle = "11"
-    ' Any failed database step ends the program. SubTitle passes a code that identifies which step
-    ' failed.
-    If DBFunctionInspect.DBOpen(DBFunctionInspect.cn1, DataArea.DBPath, SubTitle) = False Then End
+    ' Any failed database step ends the program. The last argument is a code that identifies which
+    ' step failed.
+    If DBFunctionInspect.DBOpen(DBFunctionInspect.cn1, DataArea.DBPath, "11") = False Then End
 
-    SubTitle = "12"
-    If DBFunctionInspect.RecordCountGet(DBFunctionInspect.cn1, DBFunctionInspect.cmd1, DBFunctionInspect.dr1, DataArea.DBPath, "tblPrintingMachineInfo", "", RecCount, SubTitle) = False Then End
+    If DBFunctionInspect.RecordCountGet(DBFunctionInspect.cn1, DBFunctionInspect.cmd1, DBFunctionInspect.dr1, DataArea.DBPath, "tblPrintingMachineInfo", "", RecCount, "12") = False Then End
     If RecCount >= 1 Then
       Ini = 0
       ParentCnt = 0
       For Cnt = 1 To RecCount
-        SubTitle = "13"
-        If DBFunctionInspect.RecordGet(DBFunctionInspect.cn1, DBFunctionInspect.cmd1, DBFunctionInspect.dr1, DataArea.DBPath, "tblPrintingMachineInfo", "", Ini, SubTitle) = False Then End
+        If DBFunctionInspect.RecordGet(DBFunctionInspect.cn1, DBFunctionInspect.cmd1, DBFunctionInspect.dr1, DataArea.DBPath, "tblPrintingMachineInfo", "", Ini, "13") = False Then End
 
         ' A null column falls back to 0 or an empty string, so the tables never hold DBNull.
         DataArea.PrinterTableWk.PrinterID = 0
@@ -74,30 +70,25 @@ Partial Public Class frmConsoleInspect
       DataArea.PrinterCount = Ini
       DataArea.ParentPrinterCount = ParentCnt
     End If
-    SubTitle = "14"
-    If DBFunctionInspect.DBClose(DBFunctionInspect.cn1, SubTitle) = False Then End
+    If DBFunctionInspect.DBClose(DBFunctionInspect.cn1, "14") = False Then End
   End Sub
 
   Private Sub SectionInfoget()
-    Dim SubTitle As String
     Dim Ini As Integer
     Dim Cnt As Integer
 
-    SubTitle = "91"
-    If DBFunctionInspect.DBOpen(DBFunctionInspect.cn1, DataArea.DBPath, SubTitle) = False Then End
+    If DBFunctionInspect.DBOpen(DBFunctionInspect.cn1, DataArea.DBPath, "91") = False Then End
 
-    SubTitle = "92"
     ' The record count is written straight into SectionCount. The loops in Tab_Selected then run 1
     ' To SectionCount.
-    If DBFunctionInspect.RecordCountGet(DBFunctionInspect.cn1, DBFunctionInspect.cmd1, DBFunctionInspect.dr1, DataArea.DBPath, "tblSectionInfo", "", DataArea.SectionCount, SubTitle) = False Then End
+    If DBFunctionInspect.RecordCountGet(DBFunctionInspect.cn1, DBFunctionInspect.cmd1, DBFunctionInspect.dr1, DataArea.DBPath, "tblSectionInfo", "", DataArea.SectionCount, "92") = False Then End
 
     If DataArea.SectionCount >= 1 Then
 
       Ini = 0
       For Cnt = 1 To DataArea.SectionCount
 
-        SubTitle = "93"
-        If DBFunctionInspect.RecordGet(DBFunctionInspect.cn1, DBFunctionInspect.cmd1, DBFunctionInspect.dr1, DataArea.DBPath, "tblSectionInfo", "", Ini, SubTitle) = False Then End
+        If DBFunctionInspect.RecordGet(DBFunctionInspect.cn1, DBFunctionInspect.cmd1, DBFunctionInspect.dr1, DataArea.DBPath, "tblSectionInfo", "", Ini, "93") = False Then End
 
         DataArea.SectionTableWk.SectionID = 0
         If DBFunctionInspect.dr1.IsDBNull(0) = False Then
@@ -131,8 +122,7 @@ Partial Public Class frmConsoleInspect
       Next Cnt
     End If
 
-    SubTitle = "94"
-    If DBFunctionInspect.DBClose(DBFunctionInspect.cn1, SubTitle) = False Then End
+    If DBFunctionInspect.DBClose(DBFunctionInspect.cn1, "94") = False Then End
   End Sub
 
   ''' <summary>
