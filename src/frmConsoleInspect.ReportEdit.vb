@@ -466,23 +466,11 @@ Partial Public Class frmConsoleInspect
 
     ' ＥｐｍＣｏｎｓｏｌＥｐｒｅｍｉｕｍのヘルプ
     Private Sub EpmConsokePremiumのヘルプCToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EpmConsokePremiumのヘルプCToolStripMenuItem.Click
-        Dim ret As Integer
-        Dim hWnd As Integer
-        Dim filePath As String
-        Dim command As Integer
-        Dim dataStr As String
-
         ' ヘルプ呼び出し用
-        hWnd = Handle.ToInt32
-
         ' The help file is looked up in the application's own folder, not in the current
-        ' directory.
-        filePath = My.Application.Info.DirectoryPath & "\" & "epmConsolePortable.HLP"
-        command = 11
-        dataStr = ""
-        ' The return value is stored but not checked, so a missing help file produces no message
+        ' directory. The return value is not checked, so a missing help file produces no message
         ' from this form.
-        ret = WinHelpByStr(hWnd, filePath, command, dataStr)
+        WinHelpByStr(Handle.ToInt32, My.Application.Info.DirectoryPath & "\" & "epmConsolePortable.HLP", HELP_FINDER, "")
     End Sub
 
     ' 時間差のチェック
