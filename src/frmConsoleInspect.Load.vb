@@ -382,7 +382,7 @@ Partial Public Class frmConsoleInspect
 
         ' The aggregation counters start at zero on every launch. Nothing carries over from the
         ' registry.
-        DispData = 0
+        DispData = DispModeCls.CncelMode
 
         '集計項目の初期化
         UPcntFP = 0

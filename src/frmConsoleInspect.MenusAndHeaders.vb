@@ -112,7 +112,7 @@ Partial Public Class frmConsoleInspect
         ' DispEdit builds the report body into PrintData. The empty check must come after it, and
         ' the header is added only once the check passes.
         DispEdit("")
-        If DispData = 0 Or PrintData = "" Then
+        If DispData = DispModeCls.CncelMode Or PrintData = "" Then
             MsgBox("データは表示されていません。", , "epmConsolePortable")
             Exit Sub
         End If
@@ -140,7 +140,7 @@ Partial Public Class frmConsoleInspect
     ''' </summary>
     Function DispCheck3() As Boolean
         DispCheck3 = True
-        If DispData <> 3 Then Exit Function
+        If DispData <> DispModeCls.DataMode Then Exit Function
         If DTcntFP <= DataDispCount Then Exit Function
 
         ' The warning shows both the limit and the actual count so the user can judge the size.
@@ -163,7 +163,7 @@ Partial Public Class frmConsoleInspect
         ' The same size check, empty check and header order apply as for printing.
         If DispCheck3() = False Then Exit Sub
         DispEdit("")
-        If DispData = 0 Or PrintData = "" Then
+        If DispData = DispModeCls.CncelMode Or PrintData = "" Then
             MsgBox("データは表示されていません。", , "epmConsolePortable")
             Exit Sub
         End If
@@ -182,7 +182,7 @@ Partial Public Class frmConsoleInspect
         ' CSVEdit fills PrintData with comma-separated rows instead of the padded print layout.
         ' The header CSVFinalEdit adds follows that format.
         CSVEdit(",")
-        If DispData = 0 Or PrintData = "" Then
+        If DispData = DispModeCls.CncelMode Or PrintData = "" Then
             MsgBox("データは表示されていません。", , "epmConsolePortable")
             Exit Sub
         End If
@@ -242,7 +242,7 @@ Partial Public Class frmConsoleInspect
         Dim wk As String
 
         Select Case DispData
-            Case 1
+            Case DispModeCls.PrintMode
                 wk = "ユーザ別×プリンタ別" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "　　集計期間："
                 ' Index 13 marks a period with no start, printed as "～ end year and month" only.
                 If DispIndexFP1 <> 13 Then
@@ -263,7 +263,7 @@ Partial Public Class frmConsoleInspect
                         & MidB("プリンタ名".PadRight(32, " "), 1, 32) _
                         & MidB("枚数".PadLeft(8, " "), 1, 10) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 2
+            Case DispModeCls.CPrintMode
                 wk = "コンピュータ別×プリンタ別" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "　　集計期間："
                 If DispIndexFP2 <> 13 Then
                     wk = wk & DispFromYFP2.ToString & "年"
@@ -281,7 +281,7 @@ Partial Public Class frmConsoleInspect
                         & MidB("プリンタ名".PadRight(32, " "), 1, 32) _
                         & MidB("枚数".PadLeft(8, " "), 1, 10) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 3
+            Case DispModeCls.DataMode
                 wk = "印刷データ" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "　　集計期間："
                 If DispIndexFPA <> 13 Then
                     wk = wk & DispFromYFPA.ToString & "年"
@@ -303,7 +303,7 @@ Partial Public Class frmConsoleInspect
                         & MidB("枚数".PadLeft(8, " "), 1, 10) _
                         & MidB(" 印刷日時".PadRight(20, " "), 1, 20) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 4
+            Case DispModeCls.UserDataMode
                 wk = "ユーザ別" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "　　集計期間："
                 If DispIndexFPB <> 13 Then
                     wk = wk & DispFromYFPB.ToString & "年"
@@ -320,7 +320,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & MidB("ユーザ名".PadRight(40, " "), 1, 40) _
                         & MidB("枚数".PadLeft(8, " "), 1, 10) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 5
+            Case DispModeCls.PrinterDataMode
                 wk = "プリンタ別" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "　　集計期間："
                 If DispIndexFPC <> 13 Then
                     wk = wk & DispFromYFPC.ToString & "年"
@@ -337,7 +337,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & MidB("プリンタ名".PadRight(40, " "), 1, 40) _
                         & MidB("枚数".PadLeft(8, " "), 1, 10) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 6
+            Case DispModeCls.ComputerDataMode
                 wk = "コンピュータ別" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "　　集計期間："
                 If DispIndexFPD <> 13 Then
                     wk = wk & DispFromYFPD.ToString & "年"
@@ -354,7 +354,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & MidB("コンピュータ名".PadRight(40, " "), 1, 40) _
                         & MidB("枚数".PadLeft(8, " "), 1, 10) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 7
+            Case DispModeCls.BusyoDataMode
                 wk = "部署別" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "　　集計期間："
                 If DispIndexFPE <> 13 Then
                     wk = wk & DispFromYFPE.ToString & "年"
@@ -375,7 +375,7 @@ Partial Public Class frmConsoleInspect
                         & MidB("　枚数(下位のみ)".PadLeft(9, " "), 1, 18) _
                         & MidB("　　枚数(全体)".PadLeft(8, " "), 1, 16) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 8
+            Case DispModeCls.PrinterBusyoDataMode
                 wk = "プリンタ別部署別" & Chr(13) & Chr(10) & Chr(13) & Chr(10) _
                     & "　　プリンタ名：" _
                     & ParentPrinterTable(DispSelectPrinterNoF).CommonPrinterName _
@@ -398,7 +398,7 @@ Partial Public Class frmConsoleInspect
                         & MidB("　枚数(下位のみ)".PadLeft(9, " "), 1, 18) _
                         & MidB("　　枚数(全体)".PadLeft(8, " "), 1, 16) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 9
+            Case DispModeCls.HierarchyMode
                 wk = "部署別別集計" & Chr(13) & Chr(10) & Chr(13) & Chr(10) _
                     & "　　部署名："
                 ' The monthly reports (9 to 12) name one subject and a single year and month. They
@@ -414,7 +414,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & MidB("　　　　　今年度枚数", 1, 20) _
                         & MidB("　　　　　前年度枚数", 1, 20) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 10
+            Case DispModeCls.PrinterSumMode
                 wk = "プリンタ別集計" & Chr(13) & Chr(10) & Chr(13) & Chr(10) _
                     & "　　プリンタ名："
                 wk = wk & ParentPrinterTable(PrintPrinterNo).CommonPrinterName _
@@ -428,7 +428,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & MidB("　　　　　今年度枚数", 1, 20) _
                         & MidB("　　　　　前年度枚数", 1, 20) & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 11
+            Case DispModeCls.UserMode
                 wk = "ユーザ別集計" & Chr(13) & Chr(10) & Chr(13) & Chr(10) _
                     & "　　ユーザ名："
                 ' The user line shows UserName followed by UserRealName in brackets.
@@ -445,7 +445,7 @@ Partial Public Class frmConsoleInspect
                         & MidB("　　　　　前年度枚数", 1, 20) _
                         & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 12
+            Case DispModeCls.ComputerMode
                 wk = "コンピュータ別集計" & Chr(13) & Chr(10) & Chr(13) & Chr(10) _
                     & "　　コンピュータ名："
                 ' ComputerNameTable holds the names themselves, so no field is read.
@@ -475,7 +475,7 @@ Partial Public Class frmConsoleInspect
         Dim wk As String
 
         Select Case DispData
-            Case 1
+            Case DispModeCls.PrintMode
                 wk = "ユーザ別×プリンタ別" & Chr(13) & Chr(10)
                 wk = wk & "集計期間,"
                 ' The period always spans five cells. An open start leaves cells 2 and 3 empty, so
@@ -494,7 +494,7 @@ Partial Public Class frmConsoleInspect
                 ' The header row names the columns in the order the body rows hold them.
                 wk = wk & "ユーザ名,プリンタ名,枚数" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 2
+            Case DispModeCls.CPrintMode
                 wk = "コンピュータ別×プリンタ別" & Chr(13) & Chr(10)
                 wk = wk & "集計期間,"
                 If DispIndexFP2 <> 13 Then
@@ -510,7 +510,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "コンピュータ名,プリンタ名,枚数" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 3
+            Case DispModeCls.DataMode
                 wk = "印刷データ" & Chr(13) & Chr(10)
                 wk = wk & "集計期間,"
                 If DispIndexFPA <> 13 Then
@@ -526,7 +526,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "ユーザ名,プリンタ名,コンピュータ名,枚数,印刷日時" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 4
+            Case DispModeCls.UserDataMode
                 wk = "ユーザ別" & Chr(13) & Chr(10)
                 wk = wk & "集計期間,"
                 If DispIndexFPB <> 13 Then
@@ -542,7 +542,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "ユーザ名,枚数" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 5
+            Case DispModeCls.PrinterDataMode
                 wk = "プリンタ別" & Chr(13) & Chr(10)
                 wk = wk & "集計期間,"
                 If DispIndexFPC <> 13 Then
@@ -558,7 +558,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "プリンタ名,枚数" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 6
+            Case DispModeCls.ComputerDataMode
                 wk = "コンピュータ別" & Chr(13) & Chr(10)
                 wk = wk & "集計期間,"
                 If DispIndexFPD <> 13 Then
@@ -574,7 +574,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "コンピュータ名,枚数" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 7
+            Case DispModeCls.BusyoDataMode
                 wk = "部署別" & Chr(13) & Chr(10)
                 wk = wk & "集計期間,"
                 If DispIndexFPE <> 13 Then
@@ -590,7 +590,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "部署名,部署階層,枚数(該当部署),枚数(下位のみ),枚数(下位全体)" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 8
+            Case DispModeCls.PrinterBusyoDataMode
                 ' The name is wrapped in double quotes so that a comma inside a printer name does
                 ' not split the cell.
                 wk = "プリンタ別部署別" & Chr(13) & Chr(10) _
@@ -612,7 +612,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "部署名,部署階層,枚数(該当部署),枚数(下位のみ),枚数(下位全体)" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 9
+            Case DispModeCls.HierarchyMode
                 ' The department full name is quoted for the same reason, keeping it in one cell.
                 wk = "部署別集計" & Chr(13) & Chr(10) & "部署名," & """" _
                                          & SectionTable(PrintBusyoNo).SectionFullName _
@@ -623,7 +623,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "月,今年度枚数,前年度枚数" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 10
+            Case DispModeCls.PrinterSumMode
                 wk = "プリンタ別集計" & Chr(13) & Chr(10) & "プリンタ名," & """" _
                              & ParentPrinterTable(PrintPrinterNo).CommonPrinterName _
                                         & """" & Chr(13) & Chr(10)
@@ -633,7 +633,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "月,今年度枚数,前年度枚数" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 11
+            Case DispModeCls.UserMode
                 ' UserName and UserRealName share one quoted cell, so the comma between them stays
                 ' inside that cell.
                 wk = "ユーザ別集計" & Chr(13) & Chr(10) _
@@ -646,7 +646,7 @@ Partial Public Class frmConsoleInspect
                 wk = wk & Chr(13) & Chr(10)
                 wk = wk & "月,今年度枚数,前年度枚数" & Chr(13) & Chr(10)
                 PrintData = wk & PrintData
-            Case 12
+            Case DispModeCls.ComputerMode
                 ' The computer name is quoted like the other subject names so that it fills a
                 ' single cell.
                 wk = "コンピュータ別集計" & Chr(13) & Chr(10) & "コンピュータ名," & """" _

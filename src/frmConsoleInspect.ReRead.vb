@@ -116,7 +116,7 @@ Partial Public Class frmConsoleInspect
 
                 ' Records which view the grid now shows, along with the period and index it was
                 ' read for, in this view's own set of fields.
-                DataArea.DispData = 1
+                DataArea.DispData = DispModeCls.PrintMode
                 DataArea.UPcntFP = recordCount
                 DataArea.DispFromYFP1 = DataArea.DispFromY
                 DataArea.DispFromMFP1 = DataArea.DispFromM
@@ -194,7 +194,7 @@ Partial Public Class frmConsoleInspect
                     Next i
                 End With
 
-                DataArea.DispData = 2
+                DataArea.DispData = DispModeCls.CPrintMode
                 DataArea.CPcntFP = recordCount
                 DataArea.DispFromYFP2 = DataArea.DispFromY
                 DataArea.DispFromMFP2 = DataArea.DispFromM
@@ -287,7 +287,7 @@ Partial Public Class frmConsoleInspect
 
                 If DBClose(cn1, "203") = False Then End
 
-                DataArea.DispData = 3
+                DataArea.DispData = DispModeCls.DataMode
                 DataArea.DTcntFP = recordCount
                 DataArea.DispFromYFPA = DataArea.DispFromY
                 DataArea.DispFromMFPA = DataArea.DispFromM
@@ -332,7 +332,7 @@ Partial Public Class frmConsoleInspect
 
                 If DBClose(cn1, "303") = False Then End
 
-                DataArea.DispData = 4
+                DataArea.DispData = DispModeCls.UserDataMode
                 DataArea.UDTcntFP = recordCount
                 DataArea.DispFromYFPB = DataArea.DispFromY
                 DataArea.DispFromMFPB = DataArea.DispFromM
@@ -393,7 +393,7 @@ Partial Public Class frmConsoleInspect
 
                 If DBClose(cn1, "403") = False Then End
 
-                DataArea.DispData = 5
+                DataArea.DispData = DispModeCls.PrinterDataMode
                 DataArea.PDTcntFP = recordCount
                 DataArea.DispFromYFPC = DataArea.DispFromY
                 DataArea.DispFromMFPC = DataArea.DispFromM
@@ -440,7 +440,7 @@ Partial Public Class frmConsoleInspect
 
                 If DBClose(cn1, "503") = False Then End
 
-                DataArea.DispData = 6
+                DataArea.DispData = DispModeCls.ComputerDataMode
                 DataArea.CDTcntFP = recordCount
                 DataArea.DispFromYFPD = DataArea.DispFromY
                 DataArea.DispFromMFPD = DataArea.DispFromM
@@ -561,7 +561,7 @@ Partial Public Class frmConsoleInspect
                     Next i
                 End With
 
-                DataArea.DispData = 7
+                DataArea.DispData = DispModeCls.BusyoDataMode
                 DataArea.EDTcntFP = recordCount
                 DataArea.DispFromYFPE = DataArea.DispFromY
                 DataArea.DispFromMFPE = DataArea.DispFromM
@@ -719,7 +719,7 @@ Partial Public Class frmConsoleInspect
                     Next i
                 End With
 
-                DataArea.DispData = 8
+                DataArea.DispData = DispModeCls.PrinterBusyoDataMode
                 DataArea.FDTcntFP = recordCount
                 DataArea.DispFromYFPF = DataArea.DispFromY
                 DataArea.DispFromMFPF = DataArea.DispFromM
