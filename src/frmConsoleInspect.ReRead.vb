@@ -11,7 +11,7 @@ Partial Public Class frmConsoleInspect
     ''' shown in DataArea.
     ''' </summary>
     Private Sub btnReRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReRead.Click
-        Dim user_id, term_from As String
+        Dim term_from As String
         Dim recordCount As Integer
         Dim dataCount As Integer
         Dim sql As String
@@ -19,15 +19,13 @@ Partial Public Class frmConsoleInspect
         Dim record_no As Integer
         Dim chozen_printer_i As Integer
         Dim section_no As Integer
-        Dim printing As String
-        Dim workUserCount As Integer
-        Dim sectione_no As Integer
+        Dim groupPrinterCount As Integer
         Dim count As Integer
         Dim wuser_id As String
         Dim wsection_id As String
         Dim sectionUserCount As Integer
         Dim userPageSum As Integer
-        Dim PackerNameMSG As String
+        Dim wprinter_id As String
 
         ' DoEvents lets the wait cursor appear before the long run of queries.
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -38,7 +36,6 @@ Partial Public Class frmConsoleInspect
         Select Case Tab.SelectedIndex
             Case 0  'ユーザー別・プリンター別
                 'データストア検索条件（期間指定）文字列
-                term_from = ""
                 Call DateSQL(term_from)
 
                 ' End stops the whole application when the database cannot be opened. Every later
@@ -135,7 +132,6 @@ Partial Public Class frmConsoleInspect
                     ReDim ParentPrintPaperSumTable(Math.Max(UserCount, ComputerNameCount), ParentPrinterCount)
 
                     'データストア検索条件（期間指定）文字列
-                    term_from = ""
                     Call DateSQL(term_from)
 
 
@@ -209,7 +205,6 @@ Partial Public Class frmConsoleInspect
                 dataCount = 0
 
                 'データストア検索条件（期間指定）文字列
-                term_from = ""
                 Call DateSQL(term_from)
 
                 If RecordCountGet(cn1, cmd1, dr1, DBPath, "tblPrintingData", term_from, dataCount, "202") = False Then End
@@ -297,7 +292,6 @@ Partial Public Class frmConsoleInspect
 
             Case 3  'ユーザー別・日時
                 'データストア検索条件（期間指定）文字列
-                term_from = ""
                 Call DateSQL(term_from)
 
 
@@ -342,7 +336,6 @@ Partial Public Class frmConsoleInspect
 
             Case 4  'プリンター別・日時
                 'データストア検索条件（期間指定）文字列
-                term_from = ""
                 Call DateSQL(term_from)
 
 
@@ -409,7 +402,6 @@ Partial Public Class frmConsoleInspect
                 If ComputerNameCount < 1 Then Exit Sub
 
                 'データストア検索条件（期間指定）文字列
-                term_from = ""
                 Call DateSQL(term_from)
 
 
@@ -464,7 +456,7 @@ Partial Public Class frmConsoleInspect
                 For i = 1 To SectionCount
                     'レコード数取得
                     'SQL文作成
-                    sectione_no = 0
+                    section_no = 0
                     wsection_id = "SectionID = " & SectionTable(i).SectionID.ToString
 
                     ' cmd2/dr2 step through the section's users while cmd1/dr1 sum their pages
@@ -476,26 +468,23 @@ Partial Public Class frmConsoleInspect
                         For count = 1 To sectionUserCount
 
                             'レコードポインタを進める
-                            If RecordGet(cn1, cmd2, dr2, DBPath, "tblUserInfo", wsection_id, sectione_no, "903") = False Then End
-
-                            user_id = "UserID = "
+                            If RecordGet(cn1, cmd2, dr2, DBPath, "tblUserInfo", wsection_id, section_no, "903") = False Then End
 
                             With dr2
-                                wuser_id = user_id & .GetInt32(0).ToString & " AND "
+                                wuser_id = "UserID = " & .GetInt32(0).ToString & " AND "
                             End With
 
                             'データストア検索条件（期間指定）文字列
-                            term_from = ""
                             Call DateSQL(term_from)
 
                             sql = wuser_id & term_from
 
                             
-                            ' Here workUserCount receives one user's page total, which is then
+                            ' Here userPageSum receives one user's page total, which is then
                             ' added into the section's column 1.
-                            If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", sql, workUserCount, "DocumentPages", "904") = False Then End
+                            If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", sql, userPageSum, "DocumentPages", "904") = False Then End
 
-                            BusyoSum(i, 1) = BusyoSum(i, 1) + workUserCount
+                            BusyoSum(i, 1) = BusyoSum(i, 1) + userPageSum
 
                         Next count
                     End If
@@ -574,21 +563,21 @@ Partial Public Class frmConsoleInspect
                 ' printer is chosen and nothing is read.
                 If ChozenPrinterBusyoDataNo < 1 Then Exit Sub
 
-                workUserCount = 0
+                groupPrinterCount = 0
 
                 '対象プリンター
                 For chozen_printer_i = 1 To PrinterCount
                     ' Collects the chosen parent printer and every printer whose ParentPrinterID
                     ' points to it. PrinterSum grows one slot per match and slot 0 is never used.
                     If PrinterTable(chozen_printer_i).PrinterID = ParentPrinterTable(ChozenPrinterBusyoDataNo).PrinterID Or PrinterTable(chozen_printer_i).ParentPrinterID = ParentPrinterTable(ChozenPrinterBusyoDataNo).PrinterID Then
-                        workUserCount = workUserCount + 1
-                        If workUserCount = 1 Then
-                            ReDim PrinterSum(workUserCount)
+                        groupPrinterCount = groupPrinterCount + 1
+                        If groupPrinterCount = 1 Then
+                            ReDim PrinterSum(groupPrinterCount)
                         Else
-                            ReDim Preserve PrinterSum(workUserCount)
+                            ReDim Preserve PrinterSum(groupPrinterCount)
                         End If
 
-                        With PrinterSum(workUserCount)
+                        With PrinterSum(groupPrinterCount)
                             .PrinterID = PrinterTable(chozen_printer_i).PrinterID
                             .PrinterName = PrinterTable(chozen_printer_i).PrinterName
                             .PageCount = 0
@@ -596,27 +585,27 @@ Partial Public Class frmConsoleInspect
                     End If
                 Next chozen_printer_i
 
-                PackerNameMSG = ""
+                wprinter_id = ""
 
 
-                If workUserCount > 0 Then
+                If groupPrinterCount > 0 Then
 
                     '検索式に対象プリンター指定を加える
-                    For i = 1 To workUserCount
+                    For i = 1 To groupPrinterCount
                         ' Builds one OR term per printer in PrinterSum. For printers 3 and 7 the
                         ' result is "PrinterID =3 OR PrinterID =7".
-                        PackerNameMSG = PackerNameMSG & "PrinterID =" & PrinterSum(i).PrinterID.ToString
-                        If i <> workUserCount Then
-                            PackerNameMSG = PackerNameMSG & " OR "
+                        wprinter_id = wprinter_id & "PrinterID =" & PrinterSum(i).PrinterID.ToString
+                        If i <> groupPrinterCount Then
+                            wprinter_id = wprinter_id & " OR "
                         End If
                     Next i
                 End If
 
-                If PackerNameMSG <> "" Then
+                If wprinter_id <> "" Then
                     ' The parentheses are required because AND binds tighter than OR: without
                     ' them, "UserID = 5 AND <period> AND PrinterID =3 OR PrinterID =7" would match
                     ' every job on printer 7 for any user and period.
-                    PackerNameMSG = "(" & PackerNameMSG & ")"
+                    wprinter_id = "(" & wprinter_id & ")"
                 End If
 
                 'ユーザー配列設定(部署ID)
@@ -634,28 +623,25 @@ Partial Public Class frmConsoleInspect
                     'レコード数取得
                     'SQL文作成
                     section_no = 0
-                    printing = "SectionID = " & SectionTable(i).SectionID.ToString
+                    wsection_id = "SectionID = " & SectionTable(i).SectionID.ToString
 
-                    If RecordCountGet(cn1, cmd2, dr2, DBPath, "tblUserInfo", printing, sectionUserCount, "902") = False Then End
+                    If RecordCountGet(cn1, cmd2, dr2, DBPath, "tblUserInfo", wsection_id, sectionUserCount, "902") = False Then End
 
                     If sectionUserCount > 0 Then
 
                         For count = 1 To sectionUserCount
 
                             'レコードポインタを進める
-                            If RecordGet(cn1, cmd2, dr2, DBPath, "tblUserInfo", printing, section_no, "903") = False Then End
-
-                            user_id = "UserID = "
+                            If RecordGet(cn1, cmd2, dr2, DBPath, "tblUserInfo", wsection_id, section_no, "903") = False Then End
 
                             With dr2
-                                wuser_id = user_id & .GetInt32(0).ToString & " AND "
+                                wuser_id = "UserID = " & .GetInt32(0).ToString & " AND "
                             End With
 
                             'データストア検索条件（期間指定）文字列
-                            term_from = ""
                             Call DateSQL(term_from)
 
-                            sql = wuser_id & term_from & " AND " & PackerNameMSG
+                            sql = wuser_id & term_from & " AND " & wprinter_id
 
                             
                             'ユーザー内レコードページ数計算
