@@ -11,7 +11,7 @@ Partial Public Class frmConsoleInspect
     ''' shown in DataArea.
     ''' </summary>
     Private Sub btnReRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReRead.Click
-        Dim term_from As String
+        Dim term_from As String = ""
         Dim recordCount As Integer
         Dim dataCount As Integer
         Dim sql As String
