@@ -119,10 +119,8 @@ Partial Public Class frmConsoleInspect
         Dim i As Integer
         Dim Kcount As Integer
         Dim SelectSQL As String
-        Dim YMinus As String
-        Dim YMinus1 As String
-        Dim YPlus As String
-        Dim YPlus1 As String
+        Dim ThisYearSQL As String = ""
+        Dim LastYearSQL As String = ""
 
         TimeDiffCheck()
         Select Case Tab.SelectedIndex
@@ -181,10 +179,8 @@ Partial Public Class frmConsoleInspect
                             UserSQL = "UserID = " & dr2.GetInt32(0).ToString & " AND "
 
                             For i = 1 To 12
-                                YMinus = ""
-                                CalcDateSQL(i, YMinus, True)
-                                YMinus1 = UserSQL & YMinus
-                                If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", YMinus1, Kcount, "DocumentPages", "804") = False Then
+                                CalcDateSQL(i, ThisYearSQL, True)
+                                If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", UserSQL & ThisYearSQL, Kcount, "DocumentPages", "804") = False Then
                                     End
                                 End If
                                 ' Kcount holds one user's pages for month i and is summed across
@@ -193,10 +189,8 @@ Partial Public Class frmConsoleInspect
                             Next i
 
                             For i = 1 To 12
-                                YPlus = ""
-                                CalcDateSQL(i, YPlus, False)
-                                YPlus1 = UserSQL & YPlus
-                                If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", YPlus1, Kcount, "DocumentPages", "805") = False Then
+                                CalcDateSQL(i, LastYearSQL, False)
+                                If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", UserSQL & LastYearSQL, Kcount, "DocumentPages", "805") = False Then
                                     End
                                 End If
 
@@ -241,7 +235,6 @@ Partial Public Class frmConsoleInspect
             Case 9
                 Dim GcountX As Integer, j As Integer
                 Dim GroupSQL As String
-                Dim WPoint As Integer
 
                 ' DGVクリア
                 Call DGVPrinterSumFrameMake()
@@ -268,10 +261,9 @@ Partial Public Class frmConsoleInspect
                         Else
                             ReDim Preserve PrinterSum(GcountX)
                         End If
-                        WPoint = GcountX
-                        PrinterSum(WPoint).PrinterID = PrinterTable(i).PrinterID
-                        PrinterSum(WPoint).PrinterName = PrinterTable(i).PrinterName
-                        PrinterSum(WPoint).PageCount = 0
+                        PrinterSum(GcountX).PrinterID = PrinterTable(i).PrinterID
+                        PrinterSum(GcountX).PrinterName = PrinterTable(i).PrinterName
+                        PrinterSum(GcountX).PageCount = 0
                     End If
                 Next
                 'YSumTableを初期化
@@ -289,10 +281,8 @@ Partial Public Class frmConsoleInspect
                 For j = 1 To GcountX
                     GroupSQL = "PrinterID = " & PrinterSum(j).PrinterID.ToString & " AND "
                     For i = 1 To 12
-                        YMinus = ""
-                        CalcDateSQL(i, YMinus, True)
-                        YMinus1 = GroupSQL & YMinus
-                        If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", YMinus1, Kcount, "DocumentPages", "702") = False Then
+                        CalcDateSQL(i, ThisYearSQL, True)
+                        If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", GroupSQL & ThisYearSQL, Kcount, "DocumentPages", "702") = False Then
                             End
                         End If
 
@@ -301,10 +291,8 @@ Partial Public Class frmConsoleInspect
                     Next i
 
                     For i = 1 To 12
-                        YPlus = ""
-                        CalcDateSQL(i, YPlus, False)
-                        YPlus1 = GroupSQL & YPlus
-                        If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", YPlus1, Kcount, "DocumentPages", "703") = False Then
+                        CalcDateSQL(i, LastYearSQL, False)
+                        If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", GroupSQL & LastYearSQL, Kcount, "DocumentPages", "703") = False Then
                             End
                         End If
 
@@ -363,22 +351,16 @@ Partial Public Class frmConsoleInspect
 
                 'printingDataテーブルから直近１年間を対象とした内容を取り出す--------------------------
                 SelectSQL = "UserID = " & UserTable(ChozenUserNo).UserID.ToString & " AND "
-                ' CalcDateSQL clears the string itself, so setting it once before the loop is
-                ' enough.
-                YMinus = ""
                 For i = 1 To 12
-                    CalcDateSQL(i, YMinus, True)
-                    YMinus1 = SelectSQL & YMinus
-                    If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", YMinus1, YSumTable(i, 1), "DocumentPages", "23") = False Then
+                    CalcDateSQL(i, ThisYearSQL, True)
+                    If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", SelectSQL & ThisYearSQL, YSumTable(i, 1), "DocumentPages", "23") = False Then
                         End
                     End If
                 Next i
 
-                YPlus = ""
                 For i = 1 To 12
-                    CalcDateSQL(i, YPlus, False)
-                    YPlus1 = SelectSQL & YPlus
-                    If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", YPlus1, YSumTable(i, 2), "DocumentPages", "23") = False Then
+                    CalcDateSQL(i, LastYearSQL, False)
+                    If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", SelectSQL & LastYearSQL, YSumTable(i, 2), "DocumentPages", "23") = False Then
                         End
                     End If
                 Next
@@ -454,20 +436,16 @@ Partial Public Class frmConsoleInspect
                     SelectSQL = "ComputerName = '" & Replace(ComputerNameTable(ChozenComputerNo).ToString, "'", "''") & "' AND "
                     ' In the computer filter, single quotes in the name are doubled so it stays
                     ' one SQL string literal: a'b becomes 'a''b'.
-                    YMinus = ""
                     For i = 1 To 12
-                        CalcDateSQL(i, YMinus, True)
-                        YMinus1 = SelectSQL & YMinus
-                        If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", YMinus1, YSumTable(i, 1), "DocumentPages", "23") = False Then
+                        CalcDateSQL(i, ThisYearSQL, True)
+                        If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", SelectSQL & ThisYearSQL, YSumTable(i, 1), "DocumentPages", "23") = False Then
                             End
                         End If
                     Next i
 
-                    YPlus = ""
                     For i = 1 To 12
-                        CalcDateSQL(i, YPlus, False)
-                        YPlus1 = SelectSQL & YPlus
-                        If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", YPlus1, YSumTable(i, 2), "DocumentPages", "23") = False Then
+                        CalcDateSQL(i, LastYearSQL, False)
+                        If RecordSum(cn1, cmd1, dr1, DBPath, "tblPrintingData", SelectSQL & LastYearSQL, YSumTable(i, 2), "DocumentPages", "23") = False Then
                             End
                         End If
                     Next
