@@ -203,9 +203,7 @@ Partial Public Class frmConsoleInspect
             Exit Sub
         End If
 
-        Dim buf As String
         Dim bufname As String = SFD.FileName
-        buf = (New System.IO.DirectoryInfo(SFD.FileName)).Name
 
         ' DoEvents lets the wait cursor be drawn before the write blocks the UI thread.
         Cursor.Current = Cursors.WaitCursor
