@@ -425,8 +425,6 @@ Partial Public Class frmConsoleInspect
             PageWidth = TempInt
         End If
 
-        Dim LinesPerPage As Integer = PageHeight / WorkFont.Height
-
         area = New RectangleF(LeftMargin, TopMargin, PageWidth, PageHeight)
 
         ' MeasureString uses the same text, size and StringFormat as DrawString, so the character
